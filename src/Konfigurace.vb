@@ -49,7 +49,8 @@ Public Class Konfigurace
     'bez ulozeneho kodu, ktery patri k tomuto pocitaci, je to trial verze
     Public ReadOnly Property isTrial As Boolean
         Get
-            Return GetLicCode = "" OrElse Not FyMacAddr = GetLicCode
+            Dim kod As String = GetLicCode
+            Return kod = "" OrElse Not FyMacAddr = kod
         End Get
     End Property
 End Class
