@@ -124,14 +124,13 @@ Public Class Form1
             Try
                 report.Prepare(True)
                 report.PrintPrepared(setterPrint)
+                ' The list and total are reset only once the label has printed.
+                ListBox1.Items.Clear()
+                LCelkem.Text = "0,00"
+                Suma = 0.0
             Catch ex As Exception
                 MsgBox(ex.Message, vbCritical, "Chyba")
             End Try
-            ' The list and total are reset even after a print error, since the inner Catch
-            ' swallows it.
-            ListBox1.Items.Clear()
-            LCelkem.Text = "0,00"
-            Suma = 0.0
         Catch ex As Exception
             MsgBox(ex.Message, vbCritical, "Chyba")
         End Try

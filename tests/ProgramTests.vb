@@ -87,14 +87,25 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
-    Public Sub TiskBezSablonyHlasiChybuAPonechaSeznam()
-        Dim dialogy = Spust({Klik("OK")},
+    Public Sub TiskBezSablonyNeboSChybouVeSabloneHlasiChybuAPonechaSeznam()
+        Dim sablona As String = Application.StartupPath & "\stitek.frx"
+        Dim dialogy = Spust({Klik("OK"), Klik("OK")},
             Sub(okno)
                 Naskenuj(okno, "290012550")
                 okno.Button2.PerformClick()
                 Assert.Equal({"125,50"}, okno.ListBox1.Items.Cast(Of String))
+                'sablona bez stranky: priprava stitku selze
+                IO.File.WriteAllText(sablona, "<Report/>")
+                Try
+                    okno.Button2.PerformClick()
+                Finally
+                    IO.File.Delete(sablona)
+                End Try
+                Assert.Equal({"125,50"}, okno.ListBox1.Items.Cast(Of String))
+                Assert.Equal("125,50", okno.LCelkem.Text)
             End Sub)
-        Assert.Equal({"Chyba: Nebyl nalezen formulář štítku, prosím vytvořte ho v nastavení aplikace."}, dialogy)
+        Assert.Equal("Chyba: Nebyl nalezen formulář štítku, prosím vytvořte ho v nastavení aplikace.", dialogy(0))
+        Assert.StartsWith("Chyba: ", dialogy(1))
     End Sub
 
     <Fact>
@@ -120,7 +131,7 @@ Public Class ProgramTests
         'cups-pdf zapise stitek az po chvili
         Dim text As String = ""
         For pokus = 1 To 60
-            Dim stitek = If(pdf.Exists, pdf.GetFiles("*.pdf").FirstOrDefault(Function(f) f.LastWriteTime >= pred), Nothing)
+            Dim stitek = If(IO.Directory.Exists(pdf.FullName), pdf.GetFiles("*.pdf").FirstOrDefault(Function(f) f.LastWriteTime >= pred), Nothing)
             If stitek IsNot Nothing Then
                 Dim pdftotext = Process.Start(New ProcessStartInfo("pdftotext", """" & stitek.FullName & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
                 text = pdftotext.StandardOutput.ReadToEnd
