@@ -120,10 +120,10 @@ Public Class Form1
             report.GetDataSource("stitek").Enabled = True
 
             'Tisk
-            Dim setterPrint As New System.Drawing.Printing.PrinterSettings
+            Dim printerSettings As New System.Drawing.Printing.PrinterSettings
             Try
                 report.Prepare(True)
-                report.PrintPrepared(setterPrint)
+                report.PrintPrepared(printerSettings)
                 ' The list and total are reset only once the label has printed.
                 ListBox1.Items.Clear()
                 LCelkem.Text = "0,00"
